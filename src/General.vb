@@ -1,0 +1,42 @@
+Module General
+
+    ''' <summary>
+    ''' Chosen database path, always set in Main before MainForm runs.
+    ''' </summary>
+    Public targetmdb As String
+    Public MainForm As New MainForm
+    Public WhatPlayer As Long
+
+    <STAThread()> _
+    Sub Main()
+        Dim oFileInfoXls As System.IO.FileInfo
+        Dim oFileInfoTvb As System.IO.FileInfo
+        Dim msg As MsgBoxResult
+
+        Dim mastermdb As String
+        mastermdb = System.AppDomain.CurrentDomain.BaseDirectory & "\tvb_master.mdb"
+
+        Dim targettvb As String
+        targettvb = System.AppDomain.CurrentDomain.BaseDirectory & "\master.tvb"
+
+        oFileInfoXls = New System.IO.FileInfo(mastermdb)
+        oFileInfoTvb = New System.IO.FileInfo(targettvb)
+
+        ' End stops the process here, so the window never opens without a database.
+        If Not oFileInfoXls.Exists And Not oFileInfoTvb.Exists Then
+            msg = MsgBox("Please ensure that master.tvb exists!", MsgBoxStyle.DefaultButton1, "Master Database not found!")
+            End
+        End If
+
+        ' When both files exist, tvb_master.mdb wins; master.tvb is used only without it.
+        If Not oFileInfoXls.Exists Then
+            targetmdb = System.AppDomain.CurrentDomain.BaseDirectory & "master.tvb"
+        Else
+            targetmdb = System.AppDomain.CurrentDomain.BaseDirectory & "tvb_master.mdb"
+        End If
+
+        System.Windows.Forms.Application.Run(MainForm)
+
+    End Sub
+
+End Module
