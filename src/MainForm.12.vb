@@ -408,14 +408,14 @@ Partial Public Class MainForm
         Dim dr As System.Data.DataRow
         ' Indexed by parent game ID, so IDs must stay within 0 to 1000; a larger ID makes the
         ' assignment below throw.
-        Dim GidArray(1000) As Long
+        Dim GidArray(1000) As Integer
         Dim conn As OleDb.OleDbConnection
         ' Starts at a value no parent ID is expected to equal, so the first variation row always
         ' starts at child 0.
         Dim variation As Long = 999999999
-        Dim count As Long = 0
+        Dim count As Integer = 0
         Dim VarNbr As Long = 0
-        Dim VarCounter As Long = 0
+        Dim VarCounter As Integer = 0
 
 
         ' Build direction for the SQL statement

@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports System.Runtime.InteropServices
 Imports System.IO
 
-Imports TheVideopacBase.xous.Security.Cryptography
+Imports TheVideopacBase.fenratia.Security.Cryptography
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
@@ -207,7 +207,7 @@ Partial Public Class MainForm
 
         'return with focus after rename-call
 
-        Dim i As Long
+        Dim i As Integer
 
         For i = 0 To TreeView1.Nodes.Count - 1
             If TreeView1.Nodes.Item(i).Tag = targetid Then
@@ -224,8 +224,8 @@ Partial Public Class MainForm
 
         'return with focus after rename-call
 
-        Dim i As Long
-        Dim j As Long
+        Dim i As Integer
+        Dim j As Integer
 
         For i = 0 To TreeView1.Nodes.Count - 1
             If TreeView1.Nodes.Item(i).IsExpanded Then

@@ -234,16 +234,16 @@ Partial Public Class MainForm
 
     End Sub
     Private Sub FillTreeView(ByVal orderby As String, ByVal expandit As Boolean)
-        Dim startp As Long
+        Dim startp As Integer
         Dim fields As String
-        Dim i As Long
+        Dim i As Integer
         Dim adapter As OleDbDataAdapter
         Dim noduh As Boolean
         Dim dataSet As DataSet
         Dim title_count As Long
         ' Maps a game ID to the index of its root node, so every game ID must lie between 0 and
         ' 1000.
-        Dim Search_Parents(1000) As Long
+        Dim Search_Parents(1000) As Integer
         Dim theConn As OleDbConnection
         Dim row As DataRow
         Dim orderby2 As String
@@ -254,7 +254,7 @@ Partial Public Class MainForm
         ' parent's child count at 0.
         Dim old_Parent As Long = 999999999
         title_count = 0
-        Dim titlenum As Long = 0
+        Dim titlenum As Integer = 0
         i = 0
         Dim varcount As Long
 
