@@ -39,4 +39,17 @@ Module General
 
     End Sub
 
+    ''' <summary>
+    ''' Hands a file or an address to the desktop, which opens it with the program that it
+    ''' associates with it. Mono's shell execute never reaches xdg-open, so on Unix that is called
+    ''' directly, with the path's backslashes turned into slashes.
+    ''' </summary>
+    Sub OpenWithDesktop(ByVal target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & target.Replace("\", "/") & """")
+        Else
+            Process.Start(target)
+        End If
+    End Sub
+
 End Module

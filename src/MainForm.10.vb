@@ -262,10 +262,9 @@ Partial Public Class MainForm
             .RestoreDirectory = False
             .Title = "Select a binary"
             If .ShowDialog() = DialogResult.OK Then
-                ' Keeps only the part after the last backslash for display, while the full path is
-                ' stored. For example "D:\O2EM\ROMS\game.bin" shows as "game.bin"; a name with no
-                ' backslash is shown whole.
-                binarylabel.Text = Split(.FileName, "\")(Split(.FileName, "\").GetUpperBound(0))
+                ' Shows only the file name, while the full path is stored. For example
+                ' "D:\O2EM\ROMS\game.bin" shows as "game.bin".
+                binarylabel.Text = System.IO.Path.GetFileName(.FileName)
                 ' BINARY is a reserved word in Access SQL, so the column name has to stay in
                 ' brackets.
                 UpdateDB(targetmdb, "[binary]", .FileName, "games_total", False, "ID", CStr(TreeView1.SelectedNode.Tag))
@@ -277,6 +276,8 @@ Partial Public Class MainForm
                 ' is little-endian on x86 Windows.
                 Dim hash As Integer = System.BitConverter.ToInt32(crc.ComputeHash(fs), 0)
                 fs.Close()
+                UpdateDB(targetmdb, "[crc]", String.Format("{0:X8}", hash), "games_total", False, "ID", CStr(TreeView1.SelectedNode.Tag))
+                CRC_Label.Text = String.Format("{0:X8}", hash)
 
             End If
         End With

@@ -18,9 +18,8 @@ Partial Public Class MainForm
         Dim FS As System.IO.FileStream
         Dim SW As System.IO.StreamWriter
 
-        ' Keeps only the part after the last backslash. For example, "C:\roms\pac.bin" gives
-        ' "pac.bin". A name with no backslash is kept whole.
-        shortname = romname.Split("\")(romname.Split("\").GetUpperBound(0))
+        ' Keeps only the file name. For example, "C:\roms\pac.bin" gives "pac.bin".
+        shortname = System.IO.Path.GetFileName(romname)
 
         options = ""
         helpFile = ""
@@ -54,9 +53,9 @@ Partial Public Class MainForm
             debugline = "debug"
         End If
         If G7000_RESUME.Checked = True Then
-            ' The save state file is named from the text before the first dot in romname. For
+            ' The save state file is named from the text before the first dot in shortname. For
             ' example, "pac.bin" becomes SAVESTATES\pac.sav under the emulator folder.
-            saveline = "savefile=" & O2EM_Path.Text & "\SAVESTATES\" & romname.Split(".")(0) & ".sav"
+            saveline = "savefile=" & O2EM_Path.Text & "\SAVESTATES\" & shortname.Split(".")(0) & ".sav"
         End If
         ' When the limiter is checked, no line is written. When it is unchecked, "nolimit" is
         ' written.
@@ -160,8 +159,8 @@ Partial Public Class MainForm
         romname = """" & romname & """"
         o = romname
         oProcess.StartInfo.WorkingDirectory = O2EM_Path.Text
-        ' Quoting the executable path protects an emulator folder that contains spaces.
-        oProcess.StartInfo.FileName = """" & O2EM_Path.Text & "\o2em.exe" & """"
+        ' FileName is never split on spaces, so an emulator folder with spaces needs no quotes.
+        oProcess.StartInfo.FileName = O2EM_Path.Text & "\o2em.exe"
         oProcess.StartInfo.Arguments = o
         oProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         oProcess.Start()
@@ -690,7 +689,7 @@ Partial Public Class MainForm
         If Not BoxImage1.Image Is Nothing Then
             BoxImage1.Image.Dispose()
         End If
-        BoxImage1.Image = Image.FromFile(cover)
+        BoxImage1.Image = Image.FromFile(cover.Replace("\", System.IO.Path.DirectorySeparatorChar))
 
         objConnection.Close()
         DataSet1 = Nothing
@@ -706,7 +705,7 @@ Partial Public Class MainForm
             If .ShowDialog = DialogResult.OK Then
                 ' Only the file name is stored, without its folder. Lookups join it to Media_Path,
                 ' so the chosen scan has to be in the media folder.
-                DataAccess.UpdateDB(targetmdb, "indexcard", .FileName.Split("\")(.FileName.Split("\").GetUpperBound(0)), "games_total", False, "ID", CType(TreeView1.SelectedNode.Tag, String))
+                DataAccess.UpdateDB(targetmdb, "indexcard", System.IO.Path.GetFileName(.FileName), "games_total", False, "ID", CType(TreeView1.SelectedNode.Tag, String))
             End If
             ' The game's data is fed again even if the dialog was cancelled.
             feeddata(1, CType(TreeView1.SelectedNode.Tag, Long), 0)
@@ -725,7 +724,7 @@ Partial Public Class MainForm
             If .ShowDialog = DialogResult.OK Then
                 ' As with the index card, only the file name is stored, so the scan must live in
                 ' Media_Path.
-                DataAccess.UpdateDB(targetmdb, "frontcover", .FileName.Split("\")(.FileName.Split("\").GetUpperBound(0)), "games_total", False, "ID", CType(TreeView1.SelectedNode.Tag, String))
+                DataAccess.UpdateDB(targetmdb, "frontcover", System.IO.Path.GetFileName(.FileName), "games_total", False, "ID", CType(TreeView1.SelectedNode.Tag, String))
             End If
             feeddata(0, CType(TreeView1.SelectedNode.Tag, Long), 0)
         End With

@@ -15,9 +15,8 @@ Partial Public Class MainForm
             .Title = "Select a cartridge scan"
 
             If .ShowDialog() = DialogResult.OK Then
-                ' Only the bare file name is stored: "C:\scans\pac.jpg" is split on backslashes
-                ' and the last piece "pac.jpg" is kept.
-                DataAccess.UpdateDB(General.targetmdb, "cartridge", OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)), "games_total", False, "ID", TreeView1.SelectedNode.Tag)
+                ' Only the bare file name is stored: "C:\scans\pac.jpg" gives "pac.jpg".
+                DataAccess.UpdateDB(General.targetmdb, "cartridge", System.IO.Path.GetFileName(OpenFileDialog1.FileName), "games_total", False, "ID", TreeView1.SelectedNode.Tag)
             End If
             ' Runs even when the dialog is cancelled, so the cartridge view is always redrawn; 1
             ' selects the cartridge view.
@@ -49,11 +48,11 @@ Partial Public Class MainForm
                 ' The placeholder name means this slot has no screenshot row yet, so a new row is
                 ' inserted instead of renaming one.
                 If S1Label.Text = "no_screen.jpg" Then
-                    DataAccess.InsertDB(General.targetmdb, "GID", "Screenshot", "Screenshots", True, TreeView1.SelectedNode.Tag, OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)))
+                    DataAccess.InsertDB(General.targetmdb, "GID", "Screenshot", "Screenshots", True, TreeView1.SelectedNode.Tag, System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                 Else
                     ' The row is found by game ID plus the file name currently shown, so the shown
                     ' name must match the stored one.
-                    DataAccess.UpdateDB2(General.targetmdb, "screenshot", OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)), "screenshots", False, "GID", TreeView1.SelectedNode.Tag, "Screenshot", S1Label.Text)
+                    DataAccess.UpdateDB2(General.targetmdb, "screenshot", System.IO.Path.GetFileName(OpenFileDialog1.FileName), "screenshots", False, "GID", TreeView1.SelectedNode.Tag, "Screenshot", S1Label.Text)
                 End If
 
             End If
@@ -82,9 +81,9 @@ Partial Public Class MainForm
 
             If .ShowDialog() = DialogResult.OK Then
                 If S2Label.Text = "no_screen.jpg" Then
-                    DataAccess.InsertDB(General.targetmdb, "GID", "Screenshot", "Screenshots", True, TreeView1.SelectedNode.Tag, OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)))
+                    DataAccess.InsertDB(General.targetmdb, "GID", "Screenshot", "Screenshots", True, TreeView1.SelectedNode.Tag, System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                 Else
-                    DataAccess.UpdateDB2(General.targetmdb, "screenshot", OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)), "screenshots", False, "GID", TreeView1.SelectedNode.Tag, "Screenshot", S2Label.Text)
+                    DataAccess.UpdateDB2(General.targetmdb, "screenshot", System.IO.Path.GetFileName(OpenFileDialog1.FileName), "screenshots", False, "GID", TreeView1.SelectedNode.Tag, "Screenshot", S2Label.Text)
                 End If
 
             End If
@@ -114,10 +113,10 @@ Partial Public Class MainForm
                 ' The placeholder name means this slot has no extra picture row yet, so a new row
                 ' is inserted.
                 If E1Label.Text = "no_extra.jpg" Then
-                    DataAccess.InsertDB(General.targetmdb, "GID", "ExtraPic", "Extra_Pics", True, TreeView1.SelectedNode.Tag, OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)))
+                    DataAccess.InsertDB(General.targetmdb, "GID", "ExtraPic", "Extra_Pics", True, TreeView1.SelectedNode.Tag, System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                 Else
                     ' The row is found by game ID plus the file name currently shown in this slot.
-                    DataAccess.UpdateDB2(General.targetmdb, "extrapic", OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)), "extra_pics", False, "GID", TreeView1.SelectedNode.Tag, "ExtraPic", E1Label.Text)
+                    DataAccess.UpdateDB2(General.targetmdb, "extrapic", System.IO.Path.GetFileName(OpenFileDialog1.FileName), "extra_pics", False, "GID", TreeView1.SelectedNode.Tag, "ExtraPic", E1Label.Text)
                 End If
 
             End If
@@ -146,9 +145,9 @@ Partial Public Class MainForm
 
             If .ShowDialog() = DialogResult.OK Then
                 If E2Label.Text = "no_extra.jpg" Then
-                    DataAccess.InsertDB(General.targetmdb, "GID", "ExtraPic", "Extra_Pics", True, TreeView1.SelectedNode.Tag, OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)))
+                    DataAccess.InsertDB(General.targetmdb, "GID", "ExtraPic", "Extra_Pics", True, TreeView1.SelectedNode.Tag, System.IO.Path.GetFileName(OpenFileDialog1.FileName))
                 Else
-                    DataAccess.UpdateDB2(General.targetmdb, "extrapic", OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)), "extra_pics", False, "GID", TreeView1.SelectedNode.Tag, "ExtraPic", E2Label.Text)
+                    DataAccess.UpdateDB2(General.targetmdb, "extrapic", System.IO.Path.GetFileName(OpenFileDialog1.FileName), "extra_pics", False, "GID", TreeView1.SelectedNode.Tag, "ExtraPic", E2Label.Text)
                 End If
             End If
 
@@ -208,7 +207,7 @@ Partial Public Class MainForm
             If .ShowDialog() = DialogResult.OK Then
                 ' Always inserts, so this adds a screenshot to the game instead of replacing the
                 ' one shown.
-                DataAccess.InsertDB(General.targetmdb, "GID", "Screenshot", "Screenshots", True, TreeView1.SelectedNode.Tag, OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)))
+                DataAccess.InsertDB(General.targetmdb, "GID", "Screenshot", "Screenshots", True, TreeView1.SelectedNode.Tag, System.IO.Path.GetFileName(OpenFileDialog1.FileName))
 
             End If
             '   go to item , being screenshot the number 3 
@@ -234,7 +233,7 @@ Partial Public Class MainForm
             .Title = "Select a screenshot"
 
             If .ShowDialog() = DialogResult.OK Then
-                DataAccess.InsertDB(General.targetmdb, "GID", "Screenshot", "Screenshots", True, TreeView1.SelectedNode.Tag, OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)))
+                DataAccess.InsertDB(General.targetmdb, "GID", "Screenshot", "Screenshots", True, TreeView1.SelectedNode.Tag, System.IO.Path.GetFileName(OpenFileDialog1.FileName))
 
             End If
 
@@ -281,7 +280,7 @@ Partial Public Class MainForm
 
             If .ShowDialog() = DialogResult.OK Then
                 ' Always inserts a new extra picture row, leaving the shown ones untouched.
-                DataAccess.InsertDB(General.targetmdb, "GID", "ExtraPic", "Extra_Pics", True, TreeView1.SelectedNode.Tag, OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)))
+                DataAccess.InsertDB(General.targetmdb, "GID", "ExtraPic", "Extra_Pics", True, TreeView1.SelectedNode.Tag, System.IO.Path.GetFileName(OpenFileDialog1.FileName))
 
             End If
 
@@ -322,7 +321,7 @@ Partial Public Class MainForm
             .Title = "Select an extrapic"
 
             If .ShowDialog() = DialogResult.OK Then
-                DataAccess.InsertDB(General.targetmdb, "GID", "ExtraPic", "Extra_Pics", True, TreeView1.SelectedNode.Tag, OpenFileDialog1.FileName.Split("\")(OpenFileDialog1.FileName.Split("\").GetUpperBound(0)))
+                DataAccess.InsertDB(General.targetmdb, "GID", "ExtraPic", "Extra_Pics", True, TreeView1.SelectedNode.Tag, System.IO.Path.GetFileName(OpenFileDialog1.FileName))
 
             End If
 

@@ -342,7 +342,7 @@ Partial Public Class MainForm
                 ' Only the file name is stored, the folder is dropped; "C:\scans\box.jpg" becomes
                 ' "box.jpg".
                 UpdateDB(targetmdb, "backcover", _
-                .FileName.Split("\"c)(.FileName.Split("\"c).GetUpperBound(0)), "games_total", False, "ID", TreeView1.SelectedNode.Tag)
+                System.IO.Path.GetFileName(.FileName), "games_total", False, "ID", TreeView1.SelectedNode.Tag)
             End If
 
             ' Runs after Cancel as well, so the view is refreshed either way.
@@ -363,13 +363,13 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
-        Process.Start("www.videopac.org")
+        OpenWithDesktop("www.videopac.org")
 
     End Sub
 
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        Process.Start("www.console-archive.example/base")
+        OpenWithDesktop("www.console-archive.example/base")
     End Sub
 
     Private Sub RunDirectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunDirectButton.Click
@@ -392,7 +392,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
-        Process.Start("www.console-archive.example")
+        OpenWithDesktop("www.console-archive.example")
     End Sub
 
     Private Sub CopyDesButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyDesButton.Click
@@ -469,8 +469,8 @@ Partial Public Class MainForm
                 ' As with covers, only the file name is kept; the folder comes from elsewhere when
                 ' the manual is opened.
                 ManualLabel.Text = _
-                .FileName.Split("\"c)(.FileName.Split("\"c).GetUpperBound(0))
-                UpdateDB(targetmdb, "manual", .FileName.Split("\"c)(.FileName.Split("\"c).GetUpperBound(0)), "games_total", False, "ID", TreeView1.SelectedNode.Tag)
+                System.IO.Path.GetFileName(.FileName)
+                UpdateDB(targetmdb, "manual", System.IO.Path.GetFileName(.FileName), "games_total", False, "ID", TreeView1.SelectedNode.Tag)
             End If
 
         End With
@@ -572,7 +572,7 @@ Partial Public Class MainForm
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 binarylabel.Text = _
-              .FileName.Split("\"c)(.FileName.Split("\"c).GetUpperBound(0))
+              System.IO.Path.GetFileName(.FileName)
 
                 ' Unlike covers and manuals, the binary is stored with its full path.
                 UpdateDB(targetmdb, "[binary]", .FileName, "games_total", False, "ID", TreeView1.SelectedNode.Tag)
@@ -627,8 +627,8 @@ Partial Public Class MainForm
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 ManualLabel.Text = _
-                .FileName.Split("\"c)(.FileName.Split("\"c).GetUpperBound(0))
-                UpdateDB(targetmdb, "manual", .FileName.Split("\"c)(.FileName.Split("\"c).GetUpperBound(0)), "games_total", False, "ID", TreeView1.SelectedNode.Tag)
+                System.IO.Path.GetFileName(.FileName)
+                UpdateDB(targetmdb, "manual", System.IO.Path.GetFileName(.FileName), "games_total", False, "ID", TreeView1.SelectedNode.Tag)
             End If
 
         End With
@@ -745,14 +745,14 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub LinkLabel1_LinkClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Process.Start("www.videopac.org")
+        OpenWithDesktop("www.videopac.org")
     End Sub
 
     Private Sub PictureBox3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
-        Process.Start("http://o2em.sourceforge.net")
+        OpenWithDesktop("http://o2em.sourceforge.net")
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        Process.Start("http://o2em.sourceforge.net")
+        OpenWithDesktop("http://o2em.sourceforge.net")
     End Sub
 End Class

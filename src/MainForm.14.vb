@@ -218,15 +218,15 @@ Partial Public Class MainForm
         End If
         manual = Media_Path.Text & "\" & manual
         ' Opens the file with the program Windows associates with its extension.
-        System.Diagnostics.Process.Start(manual)
+        OpenWithDesktop(manual)
     End Sub
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
-        System.Diagnostics.Process.Start("www.lorbera.example")
+        OpenWithDesktop("www.lorbera.example")
     End Sub
 
     Private Sub PictureBox4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
-        System.Diagnostics.Process.Start("www.lorbera.example")
+        OpenWithDesktop("www.lorbera.example")
     End Sub
 
     Private Sub ImportButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportButton.Click
@@ -461,7 +461,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub WebLaunchExtern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WebLaunchExtern.Click
-        System.Diagnostics.Process.Start(AxWebBrowser2.LocationURL)
+        OpenWithDesktop(AxWebBrowser2.LocationURL)
     End Sub
 #End Region
 
@@ -502,7 +502,7 @@ Partial Public Class MainForm
         ' is opened.
         If FileName <> "" Then
             FileName = Media_Path.Text & "\" & FileName
-            System.Diagnostics.Process.Start(FileName)
+            OpenWithDesktop(FileName)
         End If
 
     End Sub

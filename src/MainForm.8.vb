@@ -126,7 +126,7 @@ Partial Public Class MainForm
         End If
         ' This is set only after GetSettings has bound LangCombo, because FillTreeView reads its
         ' value for the language filter.
-        LangCombo.SelectedValue = hidden_lang.Text
+        LangCombo.SelectedValue = CLng(hidden_lang.Text)
         FillTreeView(CStr(SortCombo.SelectedItem), False)
     End Sub
     ''' <summary>

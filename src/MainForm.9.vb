@@ -94,7 +94,7 @@ Partial Public Class MainForm
                     BoxImage1.Image.Dispose()
                 End If
 
-                BoxImage1.Image = System.Drawing.Image.FromFile(frontcover)
+                BoxImage1.Image = System.Drawing.Image.FromFile(frontcover.Replace("\", System.IO.Path.DirectorySeparatorChar))
 
 
             Case 1 'indexcards
@@ -130,8 +130,8 @@ Partial Public Class MainForm
                     IndexImage.Image.Dispose()
                 End If
 
-                CartImage.Image = System.Drawing.Image.FromFile(cartridge)
-                IndexImage.Image = System.Drawing.Image.FromFile(indexcard)
+                CartImage.Image = System.Drawing.Image.FromFile(cartridge.Replace("\", System.IO.Path.DirectorySeparatorChar))
+                IndexImage.Image = System.Drawing.Image.FromFile(indexcard.Replace("\", System.IO.Path.DirectorySeparatorChar))
 
 
             Case 2 'manual
@@ -219,7 +219,7 @@ Partial Public Class MainForm
                     ExtraContext1.MenuItems(0).Enabled = True
                     ExtraContext1.MenuItems(2).Enabled = True
                 End If
-                I_ExtraPic1.Image = System.Drawing.Image.FromFile(extrapics(extrapage))
+                I_ExtraPic1.Image = System.Drawing.Image.FromFile(extrapics(extrapage).Replace("\", System.IO.Path.DirectorySeparatorChar))
 
                 If extracount = 0 Then
                     extrapics(1) = Media_Path.Text & "\" & "no_extra.jpg"
@@ -236,7 +236,7 @@ Partial Public Class MainForm
                     ExtraContext2.MenuItems(0).Enabled = True
                     ExtraContext2.MenuItems(2).Enabled = True
                 End If
-                I_ExtraPic2.Image = System.Drawing.Image.FromFile(extrapics(extrapage + 1))
+                I_ExtraPic2.Image = System.Drawing.Image.FromFile(extrapics(extrapage + 1).Replace("\", System.IO.Path.DirectorySeparatorChar))
 
                 ' Two pictures per page, rounded up: 5 pictures give 3 pages, and the second slot
                 ' of page 3 shows the placeholder.
@@ -314,7 +314,7 @@ Partial Public Class MainForm
                     Screencontext1.MenuItems(0).Enabled = True
                     Screencontext1.MenuItems(2).Enabled = True
                 End If
-                I_Screenshot1.Image = System.Drawing.Image.FromFile(screens(screenpage))
+                I_Screenshot1.Image = System.Drawing.Image.FromFile(screens(screenpage).Replace("\", System.IO.Path.DirectorySeparatorChar))
 
                 If screencount = 0 Then
                     screens(1) = Media_Path.Text & "\" & "no_screen.jpg"
@@ -331,7 +331,7 @@ Partial Public Class MainForm
                     Screencontext2.MenuItems(0).Enabled = True
                     Screencontext2.MenuItems(2).Enabled = True
                 End If
-                I_Screenshot2.Image = System.Drawing.Image.FromFile(screens(screenpage + 1))
+                I_Screenshot2.Image = System.Drawing.Image.FromFile(screens(screenpage + 1).Replace("\", System.IO.Path.DirectorySeparatorChar))
 
                 screenpages = CInt(System.Math.Ceiling(screencount / 2))
                 If screencount = 0 Then
@@ -425,7 +425,7 @@ Partial Public Class MainForm
                 DescriptionBox.Text = description
 
                 ' Only the file name of the binary is shown, without its folder.
-                binarylabel.Text = binaryfile.Split("\")(binaryfile.Split("\").GetUpperBound(0))
+                binarylabel.Text = System.IO.Path.GetFileName(binaryfile)
 
                 HScoreLabel.Text = highscore
                 HScoreBox.Text = highscore

@@ -1,0 +1,130 @@
+Imports System.Linq
+Imports Microsoft.Win32
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' A program folder of a test's own: master.tvb made from the shipped master.sql, its Paths rows
+''' pointed at the O2EM, Media and Screenshots folders beside it, and the media placeholders.
+''' </summary>
+Friend Class ProgramFolder
+    Public ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "tvb-" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly Database As String = Path.Combine(Root, "master.tvb")
+    Public ReadOnly Media As String = Path.Combine(Root, "Media")
+    Public ReadOnly O2EM As String = Path.Combine(Root, "O2EM")
+    Public ReadOnly Screenshots As String = Path.Combine(Root, "Screenshots")
+
+    Public Sub New()
+        Directory.CreateDirectory(O2EM)
+        Directory.CreateDirectory(Screenshots)
+        Directory.CreateDirectory(Media)
+        For Each placeholder In Directory.GetFiles("Media")
+            File.Copy(placeholder, Path.Combine(Media, Path.GetFileName(placeholder)))
+        Next
+        Sql(File.ReadAllText("master.sql"))
+        Sql("UPDATE Paths SET Path = ? || Path", Root & "/")
+        TheVideopacBase.General.targetmdb = Database
+    End Sub
+
+    ''' <summary>
+    ''' Runs SQL on the database, "?" bound to the values in order, and gives the first value.
+    ''' </summary>
+    Public Function Sql(ByVal text As String, ParamArray values As Object()) As Object
+        Using connection As New SqliteConnection("Data Source=" & Database)
+            connection.Open()
+            Using command As New SqliteCommand(text, connection)
+                For Each value In values
+                    command.Parameters.Add(New SqliteParameter() With {.Value = value})
+                Next
+                Return command.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Adds a game with a title in each language (the second gets a "DE " in front) and gives its ID.
+    ''' </summary>
+    Public Function AddGame(ByVal title As String, Optional ByVal parent As Long = 0, Optional ByVal manufacturer As Long = 1, Optional ByVal year As Long = 1) As Long
+        Dim id As Long = CLng(Sql("INSERT INTO games (Type, Manufacturer, Variation, ReleaseYear, Rarity) VALUES (1, ?, ?, ?, 1); SELECT last_insert_rowid()", manufacturer, parent, year))
+        Sql("INSERT INTO game_titles (GID, LID, Title) VALUES (?, 1, ?), (?, 2, ?)", id, title, id, "DE " & title)
+        Return id
+    End Function
+
+    ''' <summary>
+    ''' A small picture in the media folder.
+    ''' </summary>
+    Public Function Picture(ByVal name As String) As String
+        Dim file As String = Path.Combine(Media, name)
+        Using bitmap As New Drawing.Bitmap(4, 4)
+            bitmap.Save(file, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Return file
+    End Function
+
+    ''' <summary>
+    ''' Starts the main form as Main does, on this folder's database. Without the settings key it is
+    ''' the first run, whose ROM scan prompt is cancelled.
+    ''' </summary>
+    Public Function Start() As TheVideopacBase.MainForm
+        Dim form As New TheVideopacBase.MainForm()
+        Dim firstRun As Boolean = Registry.CurrentUser.OpenSubKey("Software\TheVideopacBase") Is Nothing
+        Dialogs.Answer(AddressOf form.Show, If(firstRun, {Dialogs.Click("Cancel")}, {}))
+        Return form
+    End Function
+
+    Public Shared Sub ForgetSettings()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\TheVideopacBase", False)
+    End Sub
+End Class
+
+''' <summary>
+''' Answers the modal dialogs that the program opens while an action runs, in the order given, and
+''' keeps what each one said: a message box's text, any other dialog's title.
+''' </summary>
+Friend Module Dialogs
+
+    Public Function Answer(ByVal action As Action, ParamArray answers As Action(Of Form)()) As List(Of String)
+        Dim said As New List(Of String)
+        Dim pending As New Queue(Of Action(Of Form))(answers)
+        Dim answered As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
+                If dialog Is Nothing Then Return
+                answered.Add(dialog)
+                Dim text As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                said.Add(If(text Is Nothing, dialog.Text, CStr(text.GetValue(dialog))))
+                If pending.Count = 0 Then
+                    dialog.DialogResult = DialogResult.Cancel
+                Else
+                    pending.Dequeue()(dialog)
+                End If
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+        Assert.True(pending.Count = 0, "dialogs that did not show: " & pending.Count & "; shown: " & String.Join(" | ", said))
+        Return said
+    End Function
+
+    ''' <summary>
+    ''' Presses the dialog's button with this text.
+    ''' </summary>
+    Public Function Click(ByVal button As String) As Action(Of Form)
+        Return Sub(dialog) dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = button).PerformClick()
+    End Function
+
+    ''' <summary>
+    ''' Types a file's path into a file dialog and opens it.
+    ''' </summary>
+    Public Function Pick(ByVal file As String) As Action(Of Form)
+        Return Sub(dialog)
+                   dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                   dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+End Module
