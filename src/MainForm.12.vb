@@ -445,7 +445,7 @@ Partial Public Class MainForm
         conn.ConnectionString = mysqlconn
 
         '   Let's first parse the parent DB only 
-        da = New OleDbDataAdapter("Select * from games_Total where variation = 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY " & orderby & " , " & "[" & SortItem & "] " & m_strfavsortorder, conn)
+        da = New OleDbDataAdapter("Select * from games_Total where variation = 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY " & orderby & " " & m_strfavsortorder & " , " & "[" & SortItem & "] " & m_strfavsortorder, conn)
 
         myds = New DataSet
         da.Fill(myds, "games_total")

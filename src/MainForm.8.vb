@@ -301,9 +301,8 @@ Partial Public Class MainForm
             Case "all"
                 If noduh = True Then
 
-                    ' The ASC or DESC in orderby2 binds only to the secondary column; the primary
-                    ' column always sorts ascending.
-                    adapter = New OleDbDataAdapter("Select * from games_total where variation = 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [" & orderby & "], [" & sq & "] " & orderby2, theConn)
+                    ' The ASC or DESC in orderby2 applies to both the primary and the secondary column.
+                    adapter = New OleDbDataAdapter("Select * from games_total where variation = 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [" & orderby & "] " & orderby2 & ", [" & sq & "] " & orderby2, theConn)
                     dataSet = New DataSet
                     adapter.Fill(dataSet, "games_total")
 
@@ -351,7 +350,7 @@ Partial Public Class MainForm
                     L_variations_found.Text = varcount
                     total_games_label.Text = i + varcount
                 Else
-                    adapter = New OleDbDataAdapter("Select * from games_total where [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY[" & orderby & "], [" & sq & "] " & orderby2, theConn)
+                    adapter = New OleDbDataAdapter("Select * from games_total where [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY[" & orderby & "] " & orderby2 & ", [" & sq & "] " & orderby2, theConn)
                     dataSet = New DataSet
                     adapter.Fill(dataSet, "games_total")
 
@@ -372,7 +371,7 @@ Partial Public Class MainForm
                     'total games + total var
                 End If
             Case "fav"
-                adapter = New OleDbDataAdapter("Select * from games_Total WHERE Fav = True AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [" & orderby & "], [" & sq & "] " & orderby2, theConn)
+                adapter = New OleDbDataAdapter("Select * from games_Total WHERE Fav = True AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [" & orderby & "] " & orderby2 & ", [" & sq & "] " & orderby2, theConn)
                 dataSet = New DataSet
                 adapter.Fill(dataSet, "games_total")
                 For Each row In dataSet.Tables("games_total").Rows

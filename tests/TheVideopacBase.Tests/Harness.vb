@@ -14,6 +14,7 @@ Friend Class ProgramFolder
     Public ReadOnly Screenshots As String = Path.Combine(Root, "Screenshots")
 
     Public Sub New()
+        ForgetSettings()
         Directory.CreateDirectory(O2EM)
         Directory.CreateDirectory(Screenshots)
         Directory.CreateDirectory(Media)
@@ -64,10 +65,10 @@ Friend Class ProgramFolder
     ''' Starts the main form as Main does, on this folder's database. Without the settings key it is
     ''' the first run, whose ROM scan prompt is cancelled.
     ''' </summary>
-    Public Function Start() As TheVideopacBase.MainForm
+    Public Function Start(ParamArray answers As Action(Of Form)()) As TheVideopacBase.MainForm
         Dim form As New TheVideopacBase.MainForm()
         Dim firstRun As Boolean = Registry.CurrentUser.OpenSubKey("Software\TheVideopacBase") Is Nothing
-        Dialogs.Answer(AddressOf form.Show, If(firstRun, {Dialogs.Click("Cancel")}, {}))
+        Dialogs.Answer(AddressOf form.Show, answers.Concat(If(firstRun, {Dialogs.Click("Cancel")}, {})).ToArray())
         Return form
     End Function
 
@@ -78,7 +79,7 @@ End Class
 
 ''' <summary>
 ''' Answers the modal dialogs that the program opens while an action runs, in the order given, and
-''' keeps what each one said: a message box's text, any other dialog's title.
+''' keeps what each one said: a message box's text, any other dialog's title and labels.
 ''' </summary>
 Friend Module Dialogs
 
@@ -91,9 +92,11 @@ Friend Module Dialogs
             Sub()
                 Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
                 If dialog Is Nothing Then Return
+                ' A dialog shows the same form each time: once hidden, it may be answered again.
                 answered.Add(dialog)
+                AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then answered.Remove(dialog)
                 Dim text As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                said.Add(If(text Is Nothing, dialog.Text, CStr(text.GetValue(dialog))))
+                said.Add(If(text Is Nothing, dialog.Text & ": " & String.Join(" ", dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text)), CStr(text.GetValue(dialog))))
                 If pending.Count = 0 Then
                     dialog.DialogResult = DialogResult.Cancel
                 Else
@@ -127,4 +130,94 @@ Friend Module Dialogs
                End Sub
     End Function
 
+End Module
+
+Friend Module Ui
+
+    ''' <summary>
+    ''' Raises a control's event as a user's action does, through its protected On... method.
+    ''' </summary>
+    Public Sub Raise(ByVal control As Object, ByVal onEvent As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a button as a user does, on the tab that holds it.
+    ''' </summary>
+    Public Sub Press(ByVal button As IButtonControl)
+        ShowTab(CType(button, Control))
+        button.PerformClick()
+    End Sub
+
+    Public Sub ShowTab(ByVal control As Control)
+        Dim page As TabPage = TryCast(control, TabPage)
+        If page IsNot Nothing Then CType(page.Parent, TabControl).SelectedTab = page
+        If control.Parent IsNot Nothing Then ShowTab(control.Parent)
+    End Sub
+
+    Public Sub DoubleClick(ByVal control As Control)
+        Raise(control, "OnDoubleClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Types one key into a control: 13 is Enter, 27 Escape.
+    ''' </summary>
+    Public Sub Key(ByVal control As Control, ByVal keyChar As Integer)
+        Raise(control, "OnKeyPress", New KeyPressEventArgs(ChrW(keyChar)))
+    End Sub
+
+    ''' <summary>
+    ''' Selects the first node, at any depth, whose text is this.
+    ''' </summary>
+    Public Function Choose(ByVal form As TheVideopacBase.MainForm, ByVal title As String) As TreeNode
+        Dim found As TreeNode = Nodes(form.TreeView1.Nodes).First(Function(n) n.Text = title)
+        form.TreeView1.SelectedNode = found
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' Ends the tree's label edit as a user does: the text typed into its edit box, then Enter.
+    ''' </summary>
+    Public Sub TypeLabel(ByVal tree As TreeView, ByVal text As String)
+        Dim box As TextBox = tree.Controls.OfType(Of TextBox)().First(Function(b) b.Visible)
+        box.Text = text
+        Raise(box, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    Public Function Nodes(ByVal level As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return level.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(Nodes(n.Nodes)))
+    End Function
+
+End Module
+
+''' <summary>
+''' A desktop of the tests' own: an xdg-open first on PATH that writes down what it is given.
+''' </summary>
+Friend Module Desktop
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "tvb-desktop-" & Process.GetCurrentProcess().Id)
+    Private ReadOnly log As String = Path.Combine(folder, "opened.txt")
+
+    Sub New()
+        Directory.CreateDirectory(folder)
+        Script(Path.Combine(folder, "xdg-open"), "echo ""$1"" >> '" & log & "'")
+        Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
+    ''' <summary>
+    ''' What the desktop was given since the last call.
+    ''' </summary>
+    Public Function Opened() As String()
+        If Not File.Exists(log) Then Return {}
+        Dim lines As String() = File.ReadAllLines(log)
+        File.Delete(log)
+        Return lines
+    End Function
+
+    ''' <summary>
+    ''' An executable shell script.
+    ''' </summary>
+    Public Sub Script(ByVal file As String, ByVal body As String)
+        IO.File.WriteAllText(file, "#!/bin/sh" & vbLf & body & vbLf)
+        Process.Start(New ProcessStartInfo("chmod", "+x """ & file & """") With {.UseShellExecute = False}).WaitForExit()
+    End Sub
 End Module
