@@ -323,8 +323,7 @@ Partial Public Class MainForm
         Dim dblang As Object
         Dim sortby, sortby2 As Long
         ' Combo boxes and registry names are paired as SortCombo with Sorting and SortCombo2 with
-        ' Sorting2. LoadRegSettings reads "SORTING", which matches "Sorting" because registry
-        ' value names are not case-sensitive.
+        ' Sorting2, the names LoadRegSettings reads.
         sortby = SortCombo2.SelectedIndex
         sortby2 = SortCombo.SelectedIndex
         dblang = LangCombo.SelectedValue
@@ -475,7 +474,7 @@ Partial Public Class MainForm
 
         sscreenshottype = key.GetValue("ShotType")
         sdebug = key.GetValue("DEBUG")
-        sortby = key.GetValue("SORTING")
+        sortby = key.GetValue("Sorting")
         sortby2 = key.GetValue("Sorting2")
         limiter = key.GetValue("Limiter")
         speed = key.GetValue("Speed")

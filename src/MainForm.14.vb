@@ -140,11 +140,9 @@ Partial Public Class MainForm
 
                 scan_result_label.Text = Count2
                 scan_result_label.Refresh()
-                ' The label is set before the increment, so it shows the number of files finished
-                ' before this one.
+                FileLen += 1
                 file_count_label.Text = FileLen
                 file_count_label.Refresh()
-                FileLen += 1
             Next
         End If
     End Sub

@@ -15,6 +15,7 @@ Friend Class ProgramFolder
 
     Public Sub New()
         ForgetSettings()
+        Desktop.Clear()
         Directory.CreateDirectory(O2EM)
         Directory.CreateDirectory(Screenshots)
         Directory.CreateDirectory(Media)
@@ -51,12 +52,12 @@ Friend Class ProgramFolder
     End Function
 
     ''' <summary>
-    ''' A small picture in the media folder.
+    ''' A small JPEG picture in the media folder, as wide as asked.
     ''' </summary>
-    Public Function Picture(ByVal name As String) As String
+    Public Function Picture(ByVal name As String, ByVal width As Integer) As String
         Dim file As String = Path.Combine(Media, name)
-        Using bitmap As New Drawing.Bitmap(4, 4)
-            bitmap.Save(file, Drawing.Imaging.ImageFormat.Png)
+        Using bitmap As New Drawing.Bitmap(width, 4)
+            bitmap.Save(file, Drawing.Imaging.ImageFormat.Jpeg)
         End Using
         Return file
     End Function
@@ -203,12 +204,21 @@ Friend Module Desktop
         Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
+    Public Sub Clear()
+        File.Delete(log)
+    End Sub
+
     ''' <summary>
-    ''' What the desktop was given since the last call.
+    ''' What the desktop was given since the last call; it starts on its own, so this waits for the
+    ''' lines expected.
     ''' </summary>
-    Public Function Opened() As String()
-        If Not File.Exists(log) Then Return {}
-        Dim lines As String() = File.ReadAllLines(log)
+    Public Function Opened(Optional ByVal expected As Integer = 1) As String()
+        Dim lines As String() = {}
+        Dim waited As Stopwatch = Stopwatch.StartNew()
+        While lines.Length < expected AndAlso waited.ElapsedMilliseconds < 5000
+            Threading.Thread.Sleep(50)
+            If File.Exists(log) Then lines = File.ReadAllLines(log)
+        End While
         File.Delete(log)
         Return lines
     End Function
