@@ -138,13 +138,13 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
-            Using adapter As New SqliteDataAdapter(SelectCommand.Inner())
+            Using command As SqliteCommand = SelectCommand.Inner(), adapter As New SqliteDataAdapter(command)
                 Return adapter.Fill(dataSet, srcTable)
             End Using
         End Function
 
         Public Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType, ByVal srcTable As String) As DataTable()
-            Using adapter As New SqliteDataAdapter(SelectCommand.Inner())
+            Using command As SqliteCommand = SelectCommand.Inner(), adapter As New SqliteDataAdapter(command)
                 Return adapter.FillSchema(dataSet, schemaType, srcTable)
             End Using
         End Function
