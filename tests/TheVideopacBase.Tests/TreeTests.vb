@@ -25,6 +25,10 @@ Public Class TreeTests
         Assert.Equal("Alpha,Chess,Zeta", Roots(form))
         Assert.Equal("Zeta Gold", form.TreeView1.Nodes(2).Nodes(0).Text)
         Assert.Equal({"3", "1", "4"}, {form.L_games_found.Text, form.L_variations_found.Text, form.total_games_label.Text})
+        form.ExpandAllButton.PerformClick()
+        Assert.True(form.TreeView1.Nodes(2).IsExpanded)
+        form.CollapseAllButton.PerformClick()
+        Assert.False(form.TreeView1.Nodes(2).IsExpanded)
         form.SortCombo2.SelectedItem = "Descending"
         Assert.Equal("Zeta,Chess,Alpha", Roots(form))
         form.SortCombo.SelectedItem = "Manufacturer"
