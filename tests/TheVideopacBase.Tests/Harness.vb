@@ -87,22 +87,26 @@ Friend Module Dialogs
     Public Function Answer(ByVal action As Action, ParamArray answers As Action(Of Form)()) As List(Of String)
         Dim said As New List(Of String)
         Dim pending As New Queue(Of Action(Of Form))(answers)
-        Dim answered As New HashSet(Of Form)
+        Dim current As Form = Nothing
+        Dim reply As Action(Of Form) = Nothing
+        Dim ticks As Integer
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
                 If dialog Is Nothing Then Return
-                ' A dialog shows the same form each time: once hidden, it may be answered again.
-                answered.Add(dialog)
-                AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then answered.Remove(dialog)
-                Dim text As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                said.Add(If(text Is Nothing, dialog.Text & ": " & String.Join(" ", dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text)), CStr(text.GetValue(dialog))))
-                If pending.Count = 0 Then
-                    dialog.DialogResult = DialogResult.Cancel
-                Else
-                    pending.Dequeue()(dialog)
+                If dialog IsNot current Then
+                    ' A dialog shows the same form each time: once hidden, it counts as a new one.
+                    current = dialog
+                    AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible AndAlso current Is dialog Then current = Nothing
+                    ticks = 0
+                    Dim text As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    said.Add(If(text Is Nothing, dialog.Text & ": " & String.Join(" ", dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text)), CStr(text.GetValue(dialog))))
+                    reply = If(pending.Count = 0, Sub(d) d.DialogResult = DialogResult.Cancel, pending.Dequeue())
                 End If
+                ' Answered once the dialog has settled, and again while it stays open.
+                If ticks Mod 10 = 1 Then reply(dialog)
+                ticks += 1
             End Sub
         timer.Start()
         Try
