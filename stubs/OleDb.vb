@@ -16,12 +16,13 @@ Namespace Global.System.Data.OleDb
         End Sub
     End Class
 
+    ''' <summary>
+    ''' A value for a "?" of the command; as with Jet, its name does not count.
+    ''' </summary>
     Public Class OleDbParameter
-        Public Property ParameterName As String
         Public Property Value As Object
 
         Public Sub New(ByVal name As String, ByVal value As Object)
-            ParameterName = name
             Me.Value = value
         End Sub
     End Class
