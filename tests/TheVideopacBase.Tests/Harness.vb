@@ -66,10 +66,10 @@ Friend Class ProgramFolder
     ''' Starts the main form as Main does, on this folder's database. Without the settings key it is
     ''' the first run, whose ROM scan prompt is cancelled.
     ''' </summary>
-    Public Function Start(ParamArray answers As Action(Of Form)()) As TheVideopacBase.MainForm
+    Public Function Start() As TheVideopacBase.MainForm
         Dim form As New TheVideopacBase.MainForm()
         Dim firstRun As Boolean = Registry.CurrentUser.OpenSubKey("Software\TheVideopacBase") Is Nothing
-        Dialogs.Answer(AddressOf form.Show, answers.Concat(If(firstRun, {Dialogs.Click("Cancel")}, {})).ToArray())
+        Dialogs.Answer(AddressOf form.Show, If(firstRun, {Dialogs.Click("Cancel")}, {}))
         Return form
     End Function
 
