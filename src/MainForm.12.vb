@@ -405,9 +405,8 @@ Partial Public Class MainForm
         Dim da As System.Data.OleDb.OleDbDataAdapter
         Dim myds As DataSet
         Dim dr As System.Data.DataRow
-        ' Indexed by parent game ID, so IDs must stay within 0 to 1000; a larger ID makes the
-        ' assignment below throw.
-        Dim GidArray(1000) As Integer
+        ' Keyed by parent game ID.
+        Dim GidArray As New System.Collections.Generic.Dictionary(Of Long, Integer)
         Dim conn As OleDb.OleDbConnection
         ' Starts at a value no parent ID is expected to equal, so the first variation row always
         ' starts at child 0.

@@ -241,9 +241,8 @@ Partial Public Class MainForm
         Dim noduh As Boolean
         Dim dataSet As DataSet
         Dim title_count As Long
-        ' Maps a game ID to the index of its root node, so every game ID must lie between 0 and
-        ' 1000.
-        Dim Search_Parents(1000) As Integer
+        ' Maps a game ID to the index of its root node.
+        Dim Search_Parents As New System.Collections.Generic.Dictionary(Of Long, Integer)
         Dim theConn As OleDbConnection
         Dim row As DataRow
         Dim orderby2 As String

@@ -90,15 +90,19 @@ Public Class TreeTests
 
     <Fact>
     Public Sub FavoritesAreSavedNodeByNodeAndListed()
+        ' A game whose ID passes 1000, with a variation under it.
+        folder.Sql("UPDATE sqlite_sequence SET seq = 1500 WHERE name = 'games'")
+        folder.AddGame("Yacht Gold", parent:=folder.AddGame("Yacht"))
         Dim form = folder.Start()
         Press(form.EditFavButton)
         Assert.True(form.TreeView1.CheckBoxes)
         Choose(form, "Chess").Checked = True
         Choose(form, "Zeta Gold").Checked = True
+        Choose(form, "Yacht Gold").Checked = True
         Press(form.EditFavButton)
         Assert.True(form.fav_radio.Checked)
-        Assert.Equal("Chess,Zeta Gold", Roots(form))
-        Assert.Equal(2L, folder.Sql("SELECT count(*) FROM games WHERE Fav"))
+        Assert.Equal("Chess,Yacht Gold,Zeta Gold", Roots(form))
+        Assert.Equal(3L, folder.Sql("SELECT count(*) FROM games WHERE Fav"))
         form.Close()
     End Sub
 
