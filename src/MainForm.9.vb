@@ -354,7 +354,7 @@ Partial Public Class MainForm
             Case 6 'metadata
                 For Each row In ds.Tables("Games_total").Rows
                     whatvariation = row.Item("Variation")
-                    highscore = row.Item("highscore")
+                    highscore = If(IsDBNull(row.Item("highscore")), 0, row.Item("highscore"))
                     whatversion = row.Item("Version")
                     whattype = row.Item("Type")
                     whatrarity = row.Item("R_ID")

@@ -38,9 +38,10 @@ Public Class DetailTests
             Assert.Equal(field.Item4, field.Item1.Text)
             Assert.Equal(field.Item4, CStr(Stored(field.Item3)))
         Next
+        folder.Sql("UPDATE games SET Highscore = NULL WHERE ID = ?", game)
         form.TabControl1.SelectedIndex = 0
         form.TabControl1.SelectedTab = form.TabPage6
-        Assert.Equal("12.50", form.UKLabel.Text)
+        Assert.Equal({"12.50", "0"}, {form.UKLabel.Text, form.HScoreLabel.Text})
         form.Close()
     End Sub
 
