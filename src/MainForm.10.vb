@@ -271,7 +271,7 @@ Partial Public Class MainForm
                 Dim crc As New CRC32
                 ' FileMode.Open needs an existing file, which the dialog's OK result normally
                 ' ensures.
-                Dim fs As New FileStream(.FileName, FileMode.Open)
+                Dim fs As New FileStream(.FileName, FileMode.Open, FileAccess.Read)
                 ' BitConverter takes the first four hash bytes in the machine's byte order, which
                 ' is little-endian on x86 Windows.
                 Dim hash As Integer = System.BitConverter.ToInt32(crc.ComputeHash(fs), 0)

@@ -585,7 +585,7 @@ Partial Public Class MainForm
 
                 ' Open a file stream with which to test.
                 Dim StreamIN As System.IO.FileStream = New _
-                System.IO.FileStream(.FileName, IO.FileMode.Open)
+                System.IO.FileStream(.FileName, IO.FileMode.Open, IO.FileAccess.Read)
                 ' Compute the hash value from the stream.
                 crc32 = System.BitConverter.ToInt32(CRCProvider.ComputeHash(StreamIN), 0)
 

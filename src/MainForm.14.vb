@@ -124,7 +124,7 @@ Partial Public Class MainForm
             ' searched.
             fInfos = mainDir.GetFiles("*.bin")
             For Each fInfo In fInfos
-                binFileStream = New System.IO.FileStream(FolderBrowserDialog1.SelectedPath & "\" & fInfo.Name, System.IO.FileMode.Open)
+                binFileStream = New System.IO.FileStream(FolderBrowserDialog1.SelectedPath & "\" & fInfo.Name, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 ' The hex text depends on the byte order of the returned hash and on
                 ' BitConverter's machine byte order. It must come out the same way the CRC values
                 ' in games_total were written. A negative Int32 still prints as 8 digits, e.g. -1

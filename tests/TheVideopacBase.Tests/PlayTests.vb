@@ -30,6 +30,13 @@ Public Class PlayTests
         Return File.ReadAllText(startedFile).Trim()
     End Function
 
+    ''' <summary>
+    ''' The ROM held open for reading alone, as a running emulator may hold it.
+    ''' </summary>
+    Private Function Held(ByVal rom As String) As FileStream
+        Return New FileStream(rom, FileMode.Open, FileAccess.Read, FileShare.Read)
+    End Function
+
     <Fact>
     Public Sub LaunchGameWritesTheConfigAndStartsTheEmulatorWithTheRom()
         Dim race As String = Rom("race.bin", "123456789")
@@ -73,13 +80,18 @@ Public Class PlayTests
         Choose(form, "Race")
         form.TabControl1.SelectedTab = form.TabPage6
         Dim nine As String = Rom("nine.bin", "123456789")
-        Dim said = Dialogs.Answer(Sub() DoubleClick(form.binarylabel), Dialogs.Pick(nine))
+        Dim said As List(Of String)
+        Using Held(nine)
+            said = Dialogs.Answer(Sub() DoubleClick(form.binarylabel), Dialogs.Pick(nine))
+        End Using
         Assert.Contains("Select a binary", said(0))
         Assert.Equal({"nine.bin", "CBF43926"}, {form.binarylabel.Text, form.CRC_Label.Text})
         Assert.Equal(nine & " CBF43926", folder.Sql("SELECT [Binary] || ' ' || CRC FROM games WHERE ID = ?", game))
 
         Dim empty As String = Rom("empty.bin", "")
-        Dialogs.Answer(Sub() DoubleClick(form.Label13), Dialogs.Pick(empty))
+        Using Held(empty)
+            Dialogs.Answer(Sub() DoubleClick(form.Label13), Dialogs.Pick(empty))
+        End Using
         Assert.Equal({"empty.bin", "00000000"}, {form.binarylabel.Text, form.CRC_Label.Text})
         Assert.Equal(empty & " 00000000", folder.Sql("SELECT [Binary] || ' ' || CRC FROM games WHERE ID = ?", game))
         form.Close()
@@ -89,12 +101,15 @@ Public Class PlayTests
     Public Sub TheScanGivesGamesTheirBinaryByCrcAndCountsThem()
         Dim chess As Long = folder.AddGame("Chess")
         folder.Sql("UPDATE games SET CRC = 'cbf43926' WHERE ID = ?", game)
-        Rom("race.bin", "123456789")
+        Dim race As String = Rom("race.bin", "123456789")
         Rom("other.bin", "other")
         Rom("notes.txt", "123456789")
         Dim form = folder.Start()
         form.FolderBrowserDialog1.SelectedPath = roms
-        Dim said = Dialogs.Answer(AddressOf form.Button4.PerformClick, Dialogs.Click("OK"))
+        Dim said As List(Of String)
+        Using Held(race)
+            said = Dialogs.Answer(AddressOf form.Button4.PerformClick, Dialogs.Click("OK"))
+        End Using
         Assert.Contains("Select your ROM directory", said(0))
         Assert.Equal({"1", "2"}, {form.scan_result_label.Text, form.file_count_label.Text})
         Assert.Equal(roms & "\race.bin", folder.Sql("SELECT [Binary] FROM games WHERE ID = ?", game))
