@@ -150,6 +150,7 @@ Module DataAccess
             MessageBox.Show(excpt.Message)
         End Try
         sqlcon.Close()
+        UpdateDB2 = sqlret
     End Function
 
     Function UpdateDB3(ByVal targetmdb As String, ByVal setfield As String, ByVal setvalue As String, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String, ByVal wherefield2 As String, ByVal wherevalue2 As String) As Object
@@ -174,6 +175,7 @@ Module DataAccess
             MessageBox.Show(excpt.Message)
         End Try
         sqlcon.Close()
+        UpdateDB3 = sqlret
     End Function
 
     Function InsertDB3(ByVal targetmdb As String, ByVal setfield1 As String, ByVal setfield2 As String, ByVal table As String, ByVal str As Boolean, ByVal setfield3 As String, ByVal setvalue1 As String, ByVal setvalue2 As String, ByVal setvalue3 As String) As Object
@@ -198,6 +200,7 @@ Module DataAccess
             MessageBox.Show(excpt.Message)
         End Try
         sqlcon.Close()
+        InsertDB3 = sqlret
     End Function
 
     Function InsertDB(ByVal targetmdb As String, ByVal setfield1 As String, ByVal setfield2 As String, ByVal table As String, ByVal str As Boolean, ByVal setvalue1 As String, ByVal setvalue2 As String) As Object
@@ -222,6 +225,7 @@ Module DataAccess
             MessageBox.Show(excpt.Message)
         End Try
         sqlcon.Close()
+        InsertDB = sqlret
     End Function
 
     Function InsertDB5(ByVal targetmdb As String, ByVal setfield1 As String, ByVal setfield2 As String, ByVal setfield3 As String, ByVal setfield4 As String, ByVal setfield5 As String, ByVal table As String, ByVal str As Boolean, ByVal setvalue1 As String, ByVal setvalue2 As String, ByVal setvalue3 As String, ByVal setvalue4 As String, ByVal setvalue5 As String) As Object
@@ -244,6 +248,7 @@ Module DataAccess
             MessageBox.Show(excpt.Message)
         End Try
         sqlcon.Close()
+        InsertDB5 = sqlret
     End Function
 
     Function DelDB2(ByVal targetmdb As String, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String, ByVal wherefield2 As String, ByVal wherevalue2 As String) As Object
@@ -268,6 +273,7 @@ Module DataAccess
             MessageBox.Show(excpt.Message)
         End Try
         sqlcon.Close()
+        DelDB2 = sqlret
     End Function
 
     Function DelDB(ByVal targetmdb As String, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String) As Object
@@ -290,6 +296,7 @@ Module DataAccess
             MessageBox.Show(excpt.Message)
         End Try
         sqlcon.Close()
+        DelDB = sqlret
     End Function
 
     Function UpdateDBBoolean(ByVal targetmdb As String, ByVal setfield As String, ByVal setvalue As Boolean, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String) As Object
@@ -314,6 +321,7 @@ Module DataAccess
             MessageBox.Show(excpt.Message)
         End Try
         sqlcon.Close()
+        UpdateDBBoolean = sqlret
     End Function
 
     Private Function ValueSql(ByVal cmd As OleDb.OleDbCommand, ByVal value As String, ByVal quoted As Boolean) As String
@@ -360,6 +368,7 @@ Module DataAccess
         Dim adoCmd As OleDbDataAdapter = New OleDbDataAdapter("select * from manufacturers", adoCon)
         Dim adoDs As DataSet = New DataSet
         adoCmd.Fill(adoDs, "manufacturers")
+        ReDim manufs(adoDs.Tables("manufacturers").Rows.Count - 1)
         For Each ooRow As DataRow In adoDs.Tables("manufacturers").Rows
             manufs(nr) = ooRow("manufacturer")
             nr = nr + 1

@@ -31,7 +31,7 @@ Public Class Player1
     Public lastkey As String
 
     Declare Function GetKeyState Lib "user32.dll" (ByVal nVirtKey As System.Windows.Forms.Keys) As Short
-    Declare Function GetAsyncKeyState Lib "user32.dll" (ByVal VKey As Long) As Integer
+    Declare Function GetAsyncKeyState Lib "user32.dll" (ByVal VKey As Integer) As Integer
 
     Function AltGrPressed() As Boolean
         ' 32768 is the high bit of the returned state, which is set while the key is down. This is
