@@ -45,8 +45,8 @@ Module DataAccess
             If sqlret Is DBNull.Value Then
                 sqlret = ""
             End If
-        Catch abc As OleDb.OleDbException
-            MessageBox.Show(abc.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -72,8 +72,8 @@ Module DataAccess
             If sqlret Is DBNull.Value Then
                 sqlret = ""
             End If
-        Catch abc As OleDb.OleDbException
-            MessageBox.Show(abc.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -94,8 +94,8 @@ Module DataAccess
             If sqlret Is DBNull.Value Then
                 sqlret = ""
             End If
-        Catch abc As OleDb.OleDbException
-            MessageBox.Show(abc.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -119,8 +119,8 @@ Module DataAccess
         Try
             sqlcon.Open()
             sqlret = sqlcmd.ExecuteNonQuery()
-        Catch excptold As OleDb.OleDbException
-            MessageBox.Show(excptold.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -144,8 +144,8 @@ Module DataAccess
         Try
             sqlcon.Open()
             sqlret = sqlcmd.ExecuteNonQuery()
-        Catch excptold As OleDb.OleDbException
-            MessageBox.Show(excptold.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -169,8 +169,8 @@ Module DataAccess
         Try
             sqlcon.Open()
             sqlret = sqlcmd.ExecuteNonQuery()
-        Catch excptold As OleDb.OleDbException
-            MessageBox.Show(excptold.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -194,8 +194,8 @@ Module DataAccess
         Try
             sqlcon.Open()
             sqlret = sqlcmd.ExecuteNonQuery()
-        Catch excptold As OleDb.OleDbException
-            MessageBox.Show(excptold.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -219,8 +219,8 @@ Module DataAccess
         Try
             sqlcon.Open()
             sqlret = sqlcmd.ExecuteNonQuery()
-        Catch excptold As OleDb.OleDbException
-            MessageBox.Show(excptold.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -242,8 +242,8 @@ Module DataAccess
         Try
             sqlcon.Open()
             sqlret = sqlcmd.ExecuteNonQuery()
-        Catch excptold As OleDb.OleDbException
-            MessageBox.Show(excptold.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -267,8 +267,8 @@ Module DataAccess
         Try
             sqlcon.Open()
             sqlret = sqlcmd.ExecuteNonQuery()
-        Catch excptold As OleDb.OleDbException
-            MessageBox.Show(excptold.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -290,8 +290,8 @@ Module DataAccess
         Try
             sqlcon.Open()
             sqlret = sqlcmd.ExecuteNonQuery()
-        Catch excptold As OleDb.OleDbException
-            MessageBox.Show(excptold.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try
@@ -315,8 +315,8 @@ Module DataAccess
         Try
             sqlcon.Open()
             sqlret = sqlcmd.ExecuteNonQuery()
-        Catch excptold As OleDb.OleDbException
-            MessageBox.Show(excptold.Message)
+        Catch oledbexcpt As OleDb.OleDbException
+            MessageBox.Show(oledbexcpt.Message)
         Catch excpt As Exception
             MessageBox.Show(excpt.Message)
         End Try

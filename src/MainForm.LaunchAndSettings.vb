@@ -322,10 +322,8 @@ Partial Public Class MainForm
         Dim music, speed, limiter, [resume] As Long
         Dim dblang As Object
         Dim sortby, sortby2 As Long
-        ' Combo boxes and registry names are paired as SortCombo with Sorting and SortCombo2 with
-        ' Sorting2, the names LoadRegSettings reads.
-        sortby = SortCombo2.SelectedIndex
-        sortby2 = SortCombo.SelectedIndex
+        sortby = SortCombo.SelectedIndex
+        sortby2 = SortCombo2.SelectedIndex
         dblang = LangCombo.SelectedValue
         ' If no language is selected, the lowest language in the database is stored. It is also
         ' mirrored into hidden_lang.
@@ -437,14 +435,14 @@ Partial Public Class MainForm
 
         key.SetValue("ShotType", ShotFileType.SelectedIndex)
         key.SetValue("DEBUG", sdebug)
-        key.SetValue("Sorting", sortby2)
+        key.SetValue("Sorting", sortby)
         key.SetValue("Limiter", limiter)
         key.SetValue("Speed", speed)
         key.SetValue("VIEW", ssourceview)
         key.SetValue("GameLang", dblang)
         key.SetValue("Resume", [resume])
         key.SetValue("DisplayStyle", sdisplaystyle)
-        key.SetValue("Sorting2", sortby)
+        key.SetValue("Sorting2", sortby2)
         ' Only 800 and 1024 are stored. LoadRegSettings treats every value other than 800 as 1024.
         key.SetValue("Resolution", s1024)
         key.SetValue("O2EM_Version", o2emversion_box.Text)

@@ -8,17 +8,17 @@ Partial Public Class MainForm
         FolderBrowserDialog1.ShowNewFolderButton = True
         Dim dir As DirectoryInfo
         Dim file As FileInfo
-        Dim tx As String
-        Dim lala As Object
-        Dim os As Integer
-        ' ShowDialog returns DialogResult.OK, which is 1, when a folder is chosen. Cancelling any
+        Dim folder As String
+        Dim answer As Object
+        Dim screenwidth As Integer
+        ' ShowDialog returns DialogResult.OK when a folder is chosen. Cancelling any
         ' of the three folder prompts ends the program at once.
-        tx = DataAccess.GetValue(targetmdb, "Path", "Type", "O2EM", "Paths", True)
-        dir = New DirectoryInfo(tx)
+        folder = DataAccess.GetValue(targetmdb, "Path", "Type", "O2EM", "Paths", True)
+        dir = New DirectoryInfo(folder)
         If dir.Exists = False Then
             FolderBrowserDialog1.Description = "O2EM directory not found! Please select one"
-            lala = FolderBrowserDialog1.ShowDialog()
-            If lala = 1 Then
+            answer = FolderBrowserDialog1.ShowDialog()
+            If answer = DialogResult.OK Then
                 O2EM_Path.Text = FolderBrowserDialog1.SelectedPath
                 ' The chosen path is written to the database because GetSettings reloads all three
                 ' paths from there and overwrites these text boxes.
@@ -27,24 +27,24 @@ Partial Public Class MainForm
                 End
             End If
         End If
-        tx = DataAccess.GetValue(targetmdb, "Path", "Type", "Media", "Paths", True)
-        dir = New DirectoryInfo(tx)
+        folder = DataAccess.GetValue(targetmdb, "Path", "Type", "Media", "Paths", True)
+        dir = New DirectoryInfo(folder)
         If dir.Exists = False Then
             FolderBrowserDialog1.Description = "Media directory not found! Please select one"
-            lala = FolderBrowserDialog1.ShowDialog()
-            If lala = 1 Then
+            answer = FolderBrowserDialog1.ShowDialog()
+            If answer = DialogResult.OK Then
                 Media_Path.Text = FolderBrowserDialog1.SelectedPath
                 DataAccess.UpdateDB(targetmdb, "Path", Media_Path.Text, "Paths", True, "Type", "Media")
             Else
                 End
             End If
         End If
-        tx = DataAccess.GetValue(targetmdb, "Path", "Type", "screenshots", "Paths", True)
-        dir = New DirectoryInfo(tx)
+        folder = DataAccess.GetValue(targetmdb, "Path", "Type", "screenshots", "Paths", True)
+        dir = New DirectoryInfo(folder)
         If dir.Exists = False Then
             FolderBrowserDialog1.Description = "Screenshots directory not found! Please select one"
-            lala = FolderBrowserDialog1.ShowDialog()
-            If lala = 1 Then
+            answer = FolderBrowserDialog1.ShowDialog()
+            If answer = DialogResult.OK Then
                 Screenshot_Path.Text = FolderBrowserDialog1.SelectedPath
                 DataAccess.UpdateDB(targetmdb, "Path", Screenshot_Path.Text, "Paths", True, "Type", "screenshots")
             Else
@@ -54,11 +54,11 @@ Partial Public Class MainForm
 
         ' Jet compares text without regard to case, so "o2em" reads the same row as "O2EM". A
         ' folder that cannot be created is ignored.
-        tx = DataAccess.GetValue(targetmdb, "Path", "Type", "o2em", "Paths", True) & "\savestates"
-        dir = New DirectoryInfo(tx)
+        folder = DataAccess.GetValue(targetmdb, "Path", "Type", "o2em", "Paths", True) & "\savestates"
+        dir = New DirectoryInfo(folder)
         If dir.Exists = False Then
             Try
-                System.IO.Directory.CreateDirectory(tx)
+                System.IO.Directory.CreateDirectory(folder)
             Catch
 
             End Try
@@ -77,10 +77,10 @@ Partial Public Class MainForm
         ' This must come before the placeholder checks, because it fills Media_Path and binds
         ' LangCombo.
         GetSettings()
-        os = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width
+        screenwidth = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width
         ' On an 800-pixel-wide primary screen, the 800 layout is forced if it is not already
         ' selected.
-        If os = 800 Then
+        If screenwidth = 800 Then
             If Radio800.Checked = False Then
                 Radio800.Checked = True
                 Radio1024.Checked = False
@@ -238,15 +238,15 @@ Partial Public Class MainForm
         Dim fields As String
         Dim i As Integer
         Dim adapter As OleDbDataAdapter
-        Dim noduh As Boolean
+        Dim hierarchical As Boolean
         Dim dataSet As DataSet
         Dim title_count As Long
         ' Maps a game ID to the index of its root node.
-        Dim Search_Parents As New System.Collections.Generic.Dictionary(Of Long, Integer)
+        Dim ParentNodes As New System.Collections.Generic.Dictionary(Of Long, Integer)
         Dim theConn As OleDbConnection
         Dim row As DataRow
         Dim orderby2 As String
-        Dim sq As String
+        Dim SortItem As String
 
 
         ' Sentinel that matches no Variation value, so the first variation row always starts its
@@ -257,19 +257,19 @@ Partial Public Class MainForm
         i = 0
         Dim varcount As Long
 
-        Dim dis As String
+        Dim view As String
         Select Case orderby
             Case "Title"
-                sq = "Manufacturer"
+                SortItem = "Manufacturer"
             Case "Manufacturer"
-                sq = "Title"
+                SortItem = "Title"
             Case "Year"
-                sq = "Title"
+                SortItem = "Title"
         End Select
         If all_games_radio.Checked = True Then
-            dis = "all"
+            view = "all"
         Else
-            dis = "fav"
+            view = "fav"
         End If
         If SortCombo2.SelectedItem = "Descending" Then
             orderby2 = "DESC"
@@ -278,10 +278,10 @@ Partial Public Class MainForm
         End If
         ' The hierarchical view is the only mode that enables EditFavButton.
         If dis_hier_radio.Checked = True Then
-            noduh = True
+            hierarchical = True
             EditFavButton.Enabled = True
         Else
-            noduh = False
+            hierarchical = False
             EditFavButton.Enabled = False
         End If
         ' Only the position is kept, because the nodes are cleared below. The same node is
@@ -296,19 +296,19 @@ Partial Public Class MainForm
         Dim cs As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & targetmdb
         theConn = New OleDbConnection()
         theConn.ConnectionString = cs
-        Select Case dis
+        Select Case view
             Case "all"
-                If noduh = True Then
+                If hierarchical = True Then
 
                     ' The ASC or DESC in orderby2 applies to both the primary and the secondary column.
-                    adapter = New OleDbDataAdapter("Select * from games_total where variation = 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [" & orderby & "] " & orderby2 & ", [" & sq & "] " & orderby2, theConn)
+                    adapter = New OleDbDataAdapter("Select * from games_total where variation = 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [" & orderby & "] " & orderby2 & ", [" & SortItem & "] " & orderby2, theConn)
                     dataSet = New DataSet
                     adapter.Fill(dataSet, "games_total")
 
                     For Each row In dataSet.Tables("games_total").Rows
                         TreeView1.Nodes.Add(row("title"))
                         TreeView1.Nodes(i).Tag = row("ID")
-                        Search_Parents(row("ID")) = i
+                        ParentNodes(row("ID")) = i
                         If row("Fav") Then
                             TreeView1.Nodes(i).Checked = True
                         Else
@@ -318,7 +318,7 @@ Partial Public Class MainForm
                     Next
                     ' Variation holds the parent game's ID, and ordering by it keeps each parent's
                     ' children together. This query must run after the root loop has filled
-                    ' Search_Parents.
+                    ' ParentNodes.
                     adapter = New OleDbDataAdapter("Select * from games_Total where variation <> 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [Variation], [Manufacturer] " & orderby2, theConn)
                     dataSet = New DataSet
                     adapter.Fill(dataSet, "games_total")
@@ -333,12 +333,12 @@ Partial Public Class MainForm
                         Else
                             titlenum = 0
                         End If
-                        TreeView1.Nodes(Search_Parents(row("Variation"))).Nodes.Add(row("title"))
-                        TreeView1.Nodes(Search_Parents(row("Variation"))).Nodes(titlenum).Tag = row("ID")
+                        TreeView1.Nodes(ParentNodes(row("Variation"))).Nodes.Add(row("title"))
+                        TreeView1.Nodes(ParentNodes(row("Variation"))).Nodes(titlenum).Tag = row("ID")
                         If row("Fav") Then
-                            TreeView1.Nodes(Search_Parents(row("Variation"))).Nodes(titlenum).Checked = True
+                            TreeView1.Nodes(ParentNodes(row("Variation"))).Nodes(titlenum).Checked = True
                         Else
-                            TreeView1.Nodes(Search_Parents(row("Variation"))).Nodes(titlenum).Checked = False
+                            TreeView1.Nodes(ParentNodes(row("Variation"))).Nodes(titlenum).Checked = False
                         End If
                         old_Parent = row("Variation")
                         varcount = varcount + 1
@@ -349,14 +349,14 @@ Partial Public Class MainForm
                     L_variations_found.Text = varcount
                     total_games_label.Text = i + varcount
                 Else
-                    adapter = New OleDbDataAdapter("Select * from games_total where [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY[" & orderby & "] " & orderby2 & ", [" & sq & "] " & orderby2, theConn)
+                    adapter = New OleDbDataAdapter("Select * from games_total where [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY[" & orderby & "] " & orderby2 & ", [" & SortItem & "] " & orderby2, theConn)
                     dataSet = New DataSet
                     adapter.Fill(dataSet, "games_total")
 
                     For Each row In dataSet.Tables("games_total").Rows
                         TreeView1.Nodes.Add(row("title"))
                         TreeView1.Nodes(i).Tag = row("ID")
-                        Search_Parents(row("ID")) = i
+                        ParentNodes(row("ID")) = i
                         If row("Fav") Then
                             TreeView1.Nodes(i).Checked = True
                         Else
@@ -370,13 +370,13 @@ Partial Public Class MainForm
                     'total games + total var
                 End If
             Case "fav"
-                adapter = New OleDbDataAdapter("Select * from games_Total WHERE Fav = True AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [" & orderby & "] " & orderby2 & ", [" & sq & "] " & orderby2, theConn)
+                adapter = New OleDbDataAdapter("Select * from games_Total WHERE Fav = True AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [" & orderby & "] " & orderby2 & ", [" & SortItem & "] " & orderby2, theConn)
                 dataSet = New DataSet
                 adapter.Fill(dataSet, "games_total")
                 For Each row In dataSet.Tables("games_total").Rows
                     TreeView1.Nodes.Add(row("title"))
                     TreeView1.Nodes(i).Tag = row("ID")
-                    Search_Parents(row("ID")) = i
+                    ParentNodes(row("ID")) = i
                     If row("Fav") Then
                         TreeView1.Nodes(i).Checked = True
                     Else
@@ -415,21 +415,21 @@ Partial Public Class MainForm
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim strpath As String
-        Dim lal As Object
+        Dim answer As Object
         FolderBrowserDialog1.Description = "Select your O2EM directory"
-        lal = FolderBrowserDialog1.ShowDialog()
-        If lal = 1 Then
+        answer = FolderBrowserDialog1.ShowDialog()
+        If answer = DialogResult.OK Then
             strpath = FolderBrowserDialog1.SelectedPath
             O2EM_Path.Text = strpath
         End If
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim strpath As String
-        Dim lal As Object
+        Dim answer As Object
 
         FolderBrowserDialog1.Description = "Select your media directory"
-        lal = FolderBrowserDialog1.ShowDialog()
-        If lal = 1 Then
+        answer = FolderBrowserDialog1.ShowDialog()
+        If answer = DialogResult.OK Then
             strpath = FolderBrowserDialog1.SelectedPath
             Media_Path.Text = strpath
         End If

@@ -157,15 +157,13 @@ Partial Public Class MainForm
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
-        Dim returnvalue As Object
+        Dim answer As Object
 
 
         FolderBrowserDialog1.Description = "Select your screenshot directory"
 
-        returnvalue = FolderBrowserDialog1.ShowDialog()
-        ' DialogResult.OK and vbOK share the value 1, so this comparison holds when the user
-        ' confirms.
-        If returnvalue = vbOK Then
+        answer = FolderBrowserDialog1.ShowDialog()
+        If answer = DialogResult.OK Then
             Screenshot_Path.Text = FolderBrowserDialog1.SelectedPath
         End If
     End Sub
@@ -401,12 +399,12 @@ Partial Public Class MainForm
     End Sub
     Private Sub savefavorites(ByVal orderby As String)
 
-        Dim mysqlconn, m_strfavsortorder, SortItem As String
+        Dim mysqlconn, orderby2, SortItem As String
         Dim da As System.Data.OleDb.OleDbDataAdapter
         Dim myds As DataSet
         Dim dr As System.Data.DataRow
         ' Keyed by parent game ID.
-        Dim GidArray As New System.Collections.Generic.Dictionary(Of Long, Integer)
+        Dim ParentNodes As New System.Collections.Generic.Dictionary(Of Long, Integer)
         Dim conn As OleDb.OleDbConnection
         ' Starts at a value no parent ID is expected to equal, so the first variation row always
         ' starts at child 0.
@@ -419,10 +417,10 @@ Partial Public Class MainForm
         ' Build direction for the SQL statement
         If (SortCombo2.SelectedItem = "Descending") Then
 
-            m_strfavsortorder = "DESC"
+            orderby2 = "DESC"
         Else
 
-            m_strfavsortorder = "ASC"
+            orderby2 = "ASC"
         End If
 
 
@@ -444,7 +442,7 @@ Partial Public Class MainForm
         conn.ConnectionString = mysqlconn
 
         '   Let's first parse the parent DB only 
-        da = New OleDbDataAdapter("Select * from games_Total where variation = 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY " & orderby & " " & m_strfavsortorder & " , " & "[" & SortItem & "] " & m_strfavsortorder, conn)
+        da = New OleDbDataAdapter("Select * from games_Total where variation = 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY " & orderby & " " & orderby2 & " , " & "[" & SortItem & "] " & orderby2, conn)
 
         myds = New DataSet
         da.Fill(myds, "games_total")
@@ -452,7 +450,7 @@ Partial Public Class MainForm
 
             ' Maps a parent game's ID to its top-level node position, in the same order as this
             ' query, for the variation pass below.
-            GidArray(dr.Item("ID")) = count
+            ParentNodes(dr.Item("ID")) = count
             ' The node at position count is taken to be this game, so the tree must list every
             ' parent game in exactly this sort order, which is why editing switches to all games.
             DataAccess.UpdateDBBoolean(General.targetmdb, "Fav", TreeView1.Nodes(count).Checked, "games_total", False, "ID", dr.Item("ID"))
@@ -461,7 +459,7 @@ Partial Public Class MainForm
         Next dr
 
         '   And then you can start looping the variations table only 
-        da = New OleDbDataAdapter("Select * from games_Total where variation <> 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [Variation], [Manufacturer] " & m_strfavsortorder, conn)
+        da = New OleDbDataAdapter("Select * from games_Total where variation <> 0 AND [LangID] = " & CLng(LangCombo.SelectedValue) & " ORDER BY [Variation], [Manufacturer] " & orderby2, conn)
 
         myds = New DataSet
         da.Fill(myds, "games_total")
@@ -475,9 +473,9 @@ Partial Public Class MainForm
                 '   so we need to skip to another node , after realignment of the counters 
                 VarCounter = 0
             End If
-            ' For example, a parent with ID 12 sitting at node 5 gives GidArray(12) = 5, and its
+            ' For example, a parent with ID 12 sitting at node 5 gives ParentNodes(12) = 5, and its
             ' second variation row reads Nodes(5).Nodes(1).
-            DataAccess.UpdateDBBoolean(General.targetmdb, "Fav", TreeView1.Nodes(GidArray(dr.Item("Variation"))).Nodes(VarCounter).Checked, "games_total", False, "ID", dr.Item("ID"))
+            DataAccess.UpdateDBBoolean(General.targetmdb, "Fav", TreeView1.Nodes(ParentNodes(dr.Item("Variation"))).Nodes(VarCounter).Checked, "games_total", False, "ID", dr.Item("ID"))
             variation = dr.Item("Variation")
             VarNbr = VarNbr + 1
         Next dr

@@ -103,11 +103,11 @@ Partial Public Class MainForm
 
     Private Sub BinScan()
 
-        Dim FileLen As Long
-        Dim Count2 As Long
+        Dim FileCount As Long
+        Dim FoundCount As Long
         Dim CRC As Integer
-        Count2 = 0
-        FileLen = 0
+        FoundCount = 0
+        FileCount = 0
         CRC = 0
 
         Dim mCRC32 As New fenratia.Security.Cryptography.CRC32
@@ -135,13 +135,13 @@ Partial Public Class MainForm
                 ' adds one to the match count.
                 Result = UpdateDB(targetmdb, "[Binary]", FolderBrowserDialog1.SelectedPath & "\" & fInfo.Name, "games_total", True, "[CRC]", String.Format("{0:X8}", CRC))
                 If Result <> 0 Then
-                    Count2 = Count2 + 1
+                    FoundCount = FoundCount + 1
                 End If
 
-                scan_result_label.Text = Count2
+                scan_result_label.Text = FoundCount
                 scan_result_label.Refresh()
-                FileLen += 1
-                file_count_label.Text = FileLen
+                FileCount += 1
+                file_count_label.Text = FileCount
                 file_count_label.Refresh()
             Next
         End If
