@@ -6,12 +6,10 @@ Module DataAccess
 
     Function GetValue(ByVal targetmdb As String, ByVal targetfield As String, ByVal field As String, ByVal value As String, ByVal table As String, ByVal str As Boolean) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Object
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand()
         sqlcmd.Connection = sqlcon
@@ -105,12 +103,10 @@ Module DataAccess
 
     Function UpdateDB(ByVal targetmdb As String, ByVal setfield As String, ByVal setvalue As String, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Integer
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand()
         sqlcmd.Connection = sqlcon
@@ -130,12 +126,10 @@ Module DataAccess
 
     Function UpdateDB2(ByVal targetmdb As String, ByVal setfield As String, ByVal setvalue As String, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String, ByVal wherefield2 As String, ByVal wherevalue2 As String) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Integer
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand()
         sqlcmd.Connection = sqlcon
@@ -155,12 +149,10 @@ Module DataAccess
 
     Function UpdateDB3(ByVal targetmdb As String, ByVal setfield As String, ByVal setvalue As String, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String, ByVal wherefield2 As String, ByVal wherevalue2 As String) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Integer
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand()
         sqlcmd.Connection = sqlcon
@@ -180,12 +172,10 @@ Module DataAccess
 
     Function InsertDB3(ByVal targetmdb As String, ByVal setfield1 As String, ByVal setfield2 As String, ByVal table As String, ByVal str As Boolean, ByVal setfield3 As String, ByVal setvalue1 As String, ByVal setvalue2 As String, ByVal setvalue3 As String) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Integer
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand()
         sqlcmd.Connection = sqlcon
@@ -205,12 +195,10 @@ Module DataAccess
 
     Function InsertDB(ByVal targetmdb As String, ByVal setfield1 As String, ByVal setfield2 As String, ByVal table As String, ByVal str As Boolean, ByVal setvalue1 As String, ByVal setvalue2 As String) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Integer
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand()
         sqlcmd.Connection = sqlcon
@@ -230,12 +218,10 @@ Module DataAccess
 
     Function InsertDB5(ByVal targetmdb As String, ByVal setfield1 As String, ByVal setfield2 As String, ByVal setfield3 As String, ByVal setfield4 As String, ByVal setfield5 As String, ByVal table As String, ByVal str As Boolean, ByVal setvalue1 As String, ByVal setvalue2 As String, ByVal setvalue3 As String, ByVal setvalue4 As String, ByVal setvalue5 As String) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Integer
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         strcmd = "INSERT INTO " & table & " (" & setfield1 & "," & setfield2 & "," & setfield3 & "," & setfield4 & "," & setfield5 & ") VALUES (" & setvalue1 & "," & setvalue2 & "," & setvalue3 & "," & setvalue4 & "," & setvalue5 & ")"
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand(strcmd, sqlcon)
@@ -253,12 +239,10 @@ Module DataAccess
 
     Function DelDB2(ByVal targetmdb As String, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String, ByVal wherefield2 As String, ByVal wherevalue2 As String) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Integer
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand()
         sqlcmd.Connection = sqlcon
@@ -278,12 +262,10 @@ Module DataAccess
 
     Function DelDB(ByVal targetmdb As String, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Integer
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         strcmd = "DELETE FROM " + table + " WHERE " + wherefield + " = " & wherevalue
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand(strcmd, sqlcon)
@@ -301,12 +283,10 @@ Module DataAccess
 
     Function UpdateDBBoolean(ByVal targetmdb As String, ByVal setfield As String, ByVal setvalue As Boolean, ByVal table As String, ByVal str As Boolean, ByVal wherefield As String, ByVal wherevalue As String) As Object
         Dim strcon As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + targetmdb
-        Dim quotes As String
         Dim strcmd As String
         Dim sqlcmd As OleDb.OleDbCommand
         Dim sqlcon As OleDb.OleDbConnection
         Dim sqlret As Integer
-        If str = True Then : quotes = "'" : Else : quotes = "" : End If
         sqlcon = New OleDb.OleDbConnection(strcon)
         sqlcmd = New OleDb.OleDbCommand()
         sqlcmd.Connection = sqlcon

@@ -11,7 +11,6 @@ Module General
     Sub Main()
         Dim oFileInfoXls As System.IO.FileInfo
         Dim oFileInfoTvb As System.IO.FileInfo
-        Dim msg As MsgBoxResult
 
         Dim mastermdb As String
         mastermdb = System.AppDomain.CurrentDomain.BaseDirectory & "\tvb_master.mdb"
@@ -24,7 +23,7 @@ Module General
 
         ' End stops the process here, so the window never opens without a database.
         If Not oFileInfoXls.Exists And Not oFileInfoTvb.Exists Then
-            msg = MsgBox("Please ensure that master.tvb exists!", MsgBoxStyle.DefaultButton1, "Master Database not found!")
+            MsgBox("Please ensure that master.tvb exists!", MsgBoxStyle.DefaultButton1, "Master Database not found!")
             End
         End If
 

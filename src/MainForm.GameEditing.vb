@@ -440,7 +440,7 @@ Partial Public Class MainForm
     Private Sub BoxImage1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BoxImage1.DoubleClick
 
 
-        OpenImageInApp(TreeView1.SelectedNode.Tag, "1")
+        OpenImageInApp(TreeView1.SelectedNode.Tag, 1)
 
 
     End Sub

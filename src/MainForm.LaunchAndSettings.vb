@@ -12,9 +12,7 @@ Partial Public Class MainForm
         Dim speed, val, binrom, helpFile, shortname, shottarget, ShotLine, scoreline, debugline, saveline As String
         Dim p1, p2 As String
         Dim oProcess As New Process
-        Dim o As String
         Dim cfgfile As String
-        Dim ftarget As System.IO.FileInfo
         Dim FS As System.IO.FileStream
         Dim SW As System.IO.StreamWriter
 
@@ -116,7 +114,6 @@ Partial Public Class MainForm
 
         'write configfile
         cfgfile = O2EM_Path.Text & "\o2em_def.cfg"
-        ftarget = New System.IO.FileInfo(cfgfile)
         ' FileMode.Create truncates any existing o2em_def.cfg, so every launch starts from a fresh
         ' file with nothing kept from the previous run.
         FS = New System.IO.FileStream(cfgfile, System.IO.FileMode.Create)
@@ -157,15 +154,14 @@ Partial Public Class MainForm
 
         ' Quotes keep a ROM path that contains spaces together as a single argument.
         romname = """" & romname & """"
-        o = romname
         oProcess.StartInfo.WorkingDirectory = O2EM_Path.Text
         ' FileName is never split on spaces, so an emulator folder with spaces needs no quotes.
         oProcess.StartInfo.FileName = O2EM_Path.Text & "\o2em.exe"
-        oProcess.StartInfo.Arguments = o
+        oProcess.StartInfo.Arguments = romname
         oProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         oProcess.Start()
 
-        DebugBox.Text = O2EM_Path.Text & "\o2em.exe " & o
+        DebugBox.Text = O2EM_Path.Text & "\o2em.exe " & romname
 
 
     End Sub

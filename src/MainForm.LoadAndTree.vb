@@ -227,20 +227,18 @@ Partial Public Class MainForm
 
         ' The sliders' values are shown as percentages, except the window size, which is shown out
         ' of 4.
-        MusicLabel.Text = CInt(G7000_Volume.Value) & " %"
-        VoiceLabel.Text = CInt(G7000_VVolume.Value) & " %"
-        SizeLabel.Text = CInt(G7000_WSize.Value) & " / 4"
-        SpeedLabel.Text = CInt(G7000_SPEED.Value) & " %"
+        MusicLabel.Text = G7000_Volume.Value & " %"
+        VoiceLabel.Text = G7000_VVolume.Value & " %"
+        SizeLabel.Text = G7000_WSize.Value & " / 4"
+        SpeedLabel.Text = G7000_SPEED.Value & " %"
 
     End Sub
     Private Sub FillTreeView(ByVal orderby As String, ByVal expandit As Boolean)
         Dim startp As Integer
-        Dim fields As String
         Dim i As Integer
         Dim adapter As OleDbDataAdapter
         Dim hierarchical As Boolean
         Dim dataSet As DataSet
-        Dim title_count As Long
         ' Maps a game ID to the index of its root node.
         Dim ParentNodes As New System.Collections.Generic.Dictionary(Of Long, Integer)
         Dim theConn As OleDbConnection
@@ -252,7 +250,6 @@ Partial Public Class MainForm
         ' Sentinel that matches no Variation value, so the first variation row always starts its
         ' parent's child count at 0.
         Dim old_Parent As Long = 999999999
-        title_count = 0
         Dim titlenum As Integer = 0
         i = 0
         Dim varcount As Long

@@ -410,7 +410,6 @@ Partial Public Class MainForm
         ' starts at child 0.
         Dim variation As Long = 999999999
         Dim count As Integer = 0
-        Dim VarNbr As Long = 0
         Dim VarCounter As Integer = 0
 
 
@@ -477,7 +476,6 @@ Partial Public Class MainForm
             ' second variation row reads Nodes(5).Nodes(1).
             DataAccess.UpdateDBBoolean(General.targetmdb, "Fav", TreeView1.Nodes(ParentNodes(dr.Item("Variation"))).Nodes(VarCounter).Checked, "games_total", False, "ID", dr.Item("ID"))
             variation = dr.Item("Variation")
-            VarNbr = VarNbr + 1
         Next dr
 
         da = Nothing

@@ -6,8 +6,6 @@ Imports System.IO
 
 Partial Public Class MainForm
 	Inherits System.Windows.Forms.Form
-#Region "Designer Vars"
-#End Region
     ''' <summary>
     ''' Copies every screenshot row whose GID equals the selected game's Variation value onto the
     ''' selected game, keyed by the selected node's Tag. It then calls feeddata only after all
@@ -212,7 +210,7 @@ Partial Public Class MainForm
         ' Or does not short-circuit, so all three tests are evaluated.
         If manual Is Nothing Or manual Is System.DBNull.Value Or manual = "" Then
             ' The fallback file has to exist in the media folder, otherwise Process.Start fails.
-            manual = "no_manual" & ".pdf"
+            manual = "no_manual.pdf"
         End If
         manual = Media_Path.Text & "\" & manual
         ' Opens the file with the program Windows associates with its extension.
@@ -294,7 +292,6 @@ Partial Public Class MainForm
         Dim MyConn As Object
         Dim MyCommand As New OleDb.OleDbCommand
         Dim SQLStr As String
-        Dim dbCommand As OleDb.OleDbCommand
 
 
         ' Constructing an OleDbConnection does not open the file, so it can be built before
@@ -306,7 +303,6 @@ Partial Public Class MainForm
         ' discarded.
         If export_file.Exists Then
             SQLStr = "DROP TABLE Import"
-            dbCommand = New OleDb.OleDbCommand(SQLStr, MyConn)
             MyConn.Open()
             MyCommand = New OleDb.OleDbCommand(SQLStr, MyConn)
             MyCommand.ExecuteNonQuery()
@@ -323,7 +319,6 @@ Partial Public Class MainForm
         ' This only creates the empty Import table; no rows are written here. The column names
         ' match what ImportButton reads.
         SQLStr = "CREATE TABLE Import ([Id] COUNTER, [CRC] TEXT(50), [Manual] TEXT(250))"
-        dbCommand = New OleDb.OleDbCommand(SQLStr, MyConn)
         MyConn.Open()
         MyCommand = New OleDb.OleDbCommand(SQLStr, MyConn)
         MyCommand.ExecuteNonQuery()
@@ -464,12 +459,11 @@ Partial Public Class MainForm
 #End Region
 
     Private Sub CartImage_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CartImage.DoubleClick
-        OpenImageInApp(TreeView1.SelectedNode.Tag, "2")
+        OpenImageInApp(TreeView1.SelectedNode.Tag, 2)
     End Sub
     ''' <summary>
     ''' WhatToDisplay codes: 1 cover, 2 cartridge, 3 index card, 4–5 extra pictures, 6–7
     ''' screenshots. Codes 1–3 read file names from the database, 4–7 from labels already filled in.
-    ''' Callers pass strings, which Option Strict Off converts to Long.
     ''' </summary>
     Public Sub OpenImageInApp(ByVal GID As Long, ByVal WhatToDisplay As Long)
         Dim FileName As String
@@ -506,24 +500,24 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub IndexImage_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndexImage.DoubleClick
-        OpenImageInApp(TreeView1.SelectedNode.Tag, "3")
+        OpenImageInApp(TreeView1.SelectedNode.Tag, 3)
 
     End Sub
 
     Private Sub I_ExtraPic1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_ExtraPic1.DoubleClick
-        OpenImageInApp(TreeView1.SelectedNode.Tag, "4")
+        OpenImageInApp(TreeView1.SelectedNode.Tag, 4)
     End Sub
 
     Private Sub I_ExtraPic2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_ExtraPic2.DoubleClick
-        OpenImageInApp(TreeView1.SelectedNode.Tag, "5")
+        OpenImageInApp(TreeView1.SelectedNode.Tag, 5)
     End Sub
 
     Private Sub I_Screenshot1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_Screenshot1.DoubleClick
-        OpenImageInApp(TreeView1.SelectedNode.Tag, "6")
+        OpenImageInApp(TreeView1.SelectedNode.Tag, 6)
     End Sub
 
     Private Sub I_Screenshot2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles I_Screenshot2.DoubleClick
-        OpenImageInApp(TreeView1.SelectedNode.Tag, "7")
+        OpenImageInApp(TreeView1.SelectedNode.Tag, 7)
     End Sub
 
 End Class
