@@ -9,7 +9,7 @@ Partial Public Class MainForm
 
     Private Sub startgame(ByVal romname As String, ByVal fromdb As Boolean)
         Dim options As String
-        Dim speed, val, binrom, helpFile, shortname, shottarget, ShotLine, scoreline, debugline, saveline As String
+        Dim speed, limitline, binrom, scanline, shortname, scoretypeline, scoreadrline, scoreline, debugline, saveline As String
         Dim p1, p2 As String
         Dim oProcess As New Process
         Dim cfgfile As String
@@ -20,12 +20,12 @@ Partial Public Class MainForm
         shortname = System.IO.Path.GetFileName(romname)
 
         options = ""
-        helpFile = ""
+        scanline = ""
         debugline = ""
-        val = ""
+        limitline = ""
         saveline = ""
-        ShotLine = ""
-        shottarget = ""
+        scoreadrline = ""
+        scoretypeline = ""
         scoreline = ""
 
         speed = "speed=" & G7000_SPEED.Value
@@ -38,12 +38,12 @@ Partial Public Class MainForm
             ' A ScoreType of 0 turns off all three score lines. Any other value writes scoreadr,
             ' scoretype and score together from the same game row.
             If sty = 0 Then
-                ShotLine = ""
-                shottarget = ""
+                scoreadrline = ""
+                scoretypeline = ""
                 scoreline = ""
             Else
-                ShotLine = "scoreadr=" & sadr
-                shottarget = "scoretype=" & sty
+                scoreadrline = "scoreadr=" & sadr
+                scoretypeline = "scoretype=" & sty
                 scoreline = "score=" & DataAccess.GetValue(targetmdb, "Highscore", "ID", CType(TreeView1.SelectedNode.Tag, String), "games_total", False)
             End If
         End If
@@ -58,9 +58,9 @@ Partial Public Class MainForm
         ' When the limiter is checked, no line is written. When it is unchecked, "nolimit" is
         ' written.
         If G7000_LIMIT.Checked = True Then
-            val = ""
+            limitline = ""
         Else
-            val = "nolimit"
+            limitline = "nolimit"
         End If
         If G7000_FullScreen.Checked Then
             options = "fullscreen"
@@ -68,7 +68,7 @@ Partial Public Class MainForm
             options = "wsize=" & G7000_WSize.Value
         End If
         If G7000_ScanLines.Checked Then
-            helpFile = "scanlines"
+            scanline = "scanlines"
         End If
         If G7000_BIOS7000.Checked Then
             binrom = "o2rom"
@@ -123,13 +123,13 @@ Partial Public Class MainForm
         SW.WriteLine("vvolume=" & G7000_VVolume.Value)
         If options <> "" Then SW.WriteLine(options)
         SW.WriteLine(binrom)
-        If helpFile <> "" Then SW.WriteLine(helpFile)
+        If scanline <> "" Then SW.WriteLine(scanline)
 
         SW.WriteLine(p1)
         SW.WriteLine(p2)
 
         If debugline <> "" Then SW.WriteLine(debugline)
-        If val <> "" Then SW.WriteLine(val)
+        If limitline <> "" Then SW.WriteLine(limitline)
 
         SW.WriteLine(speed)
         ' The screenshot pattern is quoted and uses the ROM name up to its first dot. For example,
@@ -137,11 +137,11 @@ Partial Public Class MainForm
         ' scshot="C:\shots\pac_@.bmp".
         SW.WriteLine("scshot=""" & Screenshot_Path.Text & "\" & shortname.Split(".")(0) & "_@." & ShotFileType.SelectedItem & """"c)
 
-        ' ShotLine is only non-empty when the game came from the database and has a nonzero
+        ' scoreadrline is only non-empty when the game came from the database and has a nonzero
         ' ScoreType. That makes it the guard for the whole group of three score lines.
-        If ShotLine <> "" Then
-            SW.WriteLine(ShotLine)
-            SW.WriteLine(shottarget)
+        If scoreadrline <> "" Then
+            SW.WriteLine(scoreadrline)
+            SW.WriteLine(scoretypeline)
             SW.WriteLine(scoreline)
         End If
 
